@@ -30,10 +30,10 @@ Public Class Form1
     Dim ListaFajlovaDV As DataView
     Dim ListaFajlovaCM As CurrencyManager
     ''' <summary>
-    ''' This is the parent of the system folder, i.e. the Windows folder. Rows of Tip 11 are copied
+    ''' This is the Windows folder, from the windir environment variable. Rows of Tip 11 are copied
     ''' there.
     ''' </summary>
-    Dim WinDir As Object = Path.GetDirectoryName(Environment.SystemDirectory)
+    Dim WinDir As Object = Environ("windir")
 
     ''' <summary>
     ''' Resolves the folders before any button is used. The text file is read first, and the HKLM
