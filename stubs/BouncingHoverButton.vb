@@ -17,42 +17,20 @@ Namespace BHBut
         Public BackColor1, BackColor2, HoverColor1, HoverColor2, ClickColor1, ClickColor2 As Color
         Public HoverForeColor, BorderNormalColor, BorderHoverColor As Color
         Public DrawBorder, BorderHover As Boolean
-        Private Mis, Klik As Boolean
-
-        Protected Overrides Sub OnMouseEnter(ByVal e As EventArgs)
-            Mis = True
-            Invalidate()
-            MyBase.OnMouseEnter(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseLeave(ByVal e As EventArgs)
-            Mis = False
-            Invalidate()
-            MyBase.OnMouseLeave(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-            Klik = True
-            Invalidate()
-            MyBase.OnMouseDown(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
-            Klik = False
-            Invalidate()
-            MyBase.OnMouseUp(e)
-        End Sub
 
         ''' <summary>
         ''' Paints the two colours top to bottom, the image where TextImageRelation puts it beside
-        ''' the text, the text centred in the rest, and the border.
+        ''' the text, the text centred in the rest, and the border. Button repaints itself when the
+        ''' mouse enters, leaves, presses or lets go.
         ''' </summary>
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            Dim mis = ClientRectangle.Contains(PointToClient(MousePosition))
+            Dim klik = mis And MouseButtons = MouseButtons.Left
             Dim boja1 = BackColor1, boja2 = BackColor2, bojaTeksta = ForeColor
-            If Klik Then
+            If klik Then
                 boja1 = ClickColor1
                 boja2 = ClickColor2
-            ElseIf Mis Then
+            ElseIf mis Then
                 boja1 = HoverColor1
                 boja2 = HoverColor2
                 bojaTeksta = HoverForeColor
@@ -74,7 +52,7 @@ Namespace BHBut
             End If
             TextRenderer.DrawText(e.Graphics, Text, Font, podrucje, bojaTeksta, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
             If DrawBorder Then
-                ControlPaint.DrawBorder(e.Graphics, ClientRectangle, If(Mis And BorderHover, BorderHoverColor, BorderNormalColor), ButtonBorderStyle.Solid)
+                ControlPaint.DrawBorder(e.Graphics, ClientRectangle, If(mis And BorderHover, BorderHoverColor, BorderNormalColor), ButtonBorderStyle.Solid)
             End If
         End Sub
     End Class
