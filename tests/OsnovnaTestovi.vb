@@ -17,7 +17,7 @@ Public Class OsnovnaTestovi
         Dim ds As New DataSet
         ds.ReadXml(Program & "ListOsnsr.xml")
         If sRedovima Then
-            ds.Tables(0).Rows.Add(1, "Računalo", "R-15", #3/15/2023#, 1000D, 4, 25D, 250.5D, 749.5D, "INV-1", Nothing)
+            ds.Tables(0).Rows.Add(1, "Računalo & miš", "R-15", #3/15/2023#, 1000D, 4, 12.5D, 250.5D, 500D, "INV-1", Nothing)
             ds.Tables(0).Rows.Add(2, "Stol")
         End If
         Return ds
@@ -54,6 +54,7 @@ Public Class OsnovnaTestovi
         VRZ_DIXML = True
         Using z As New Zatvarac(Sub(d As frmPohranaFajla) d.btnOdustani.PerformClick()), f = Forma(Popis())
             f.txtOIB.Text = "12345678901"
+            f.txtNaziv.Text = "Firma <A & B>"
             f.txtIme.Text = "Ana"
             f.btnUpisNaMagnXML.PerformClick()
             Assert.Empty(z.Poruke)
@@ -66,12 +67,13 @@ Public Class OsnovnaTestovi
         Assert.Equal("2023-01-01", xml.Descendants(ns + "DatumOd").Single().Value)
         Assert.Equal("2023-12-31", xml.Descendants(ns + "DatumDo").Single().Value)
         Assert.Equal("12345678901", xml.Descendants(ns + "OIB").Single().Value)
+        Assert.Equal("Firma <A & B>", xml.Descendants(ns + "Naziv").Single().Value)
         Dim stavke = xml.Descendants(ns + "Stavka").ToList()
         Assert.Equal(2, stavke.Count)
-        Assert.Equal({"1", "Računalo", "R-15", "2023-03-15", "1000,00", "1000,00", "4", "25", "250,50", "749,50", "INV-1", ""},
+        Assert.Equal({"1", "Računalo & miš", "R-15", "2023-03-15", "1000.00", "750.50", "4", "12.5", "250.50", "500.00", "INV-1", ""},
                      stavke(0).Elements().Select(Function(e) e.Value))
-        Assert.Equal({"2", "Stol", "", "", "0,00", "0,00", "", "", "0,00", "0,00", "", ""}, stavke(1).Elements().Select(Function(e) e.Value))
-        Assert.Equal({"1000,00", "1000,00", "250,50", "749,50"}, {"UkNabavnaVrijednost", "UkKnjigVrijednost", "UkSvotaOtpisa", "UkKnjigVrijedNaKrajuGodine"}.Select(Function(i) xml.Descendants(ns + i).Single().Value))
+        Assert.Equal({"2", "Stol", "", "", "0.00", "0.00", "", "", "0.00", "0.00", "", ""}, stavke(1).Elements().Select(Function(e) e.Value))
+        Assert.Equal({"1000.00", "750.50", "250.50", "500.00"}, {"UkNabavnaVrijednost", "UkKnjigVrijednost", "UkSvotaOtpisa", "UkKnjigVrijedNaKrajuGodine"}.Select(Function(i) xml.Descendants(ns + i).Single().Value))
     End Sub
 
     <Fact>

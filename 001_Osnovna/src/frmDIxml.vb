@@ -38,6 +38,8 @@ Public Class frmDIxml
             txtMjesto.Text = preslMjestoT
             txtUlica.Text = preslUlicaT
             txtBroj.Text = preslBrojT
+            txtIme.Text = preslImeT
+            txtPrezime.Text = preslPrezimeT
             txtSifraDjelatnosti.Text = preslSifraDjelatnostiT
             txtIspostava.Text = preslIspostavaT
 
@@ -80,6 +82,10 @@ Public Class frmDIxml
             ' Exporting again on the same day deletes the earlier file and replaces it.
             NazivFajla = TekPath + "DI_" + Now.ToShortDateString.ToString + ".XML"
 
+            ' With no rows in the view, the method returns without writing a file, and a same-day
+            ' file stays as it is.
+            If Dekl.GListOsnsrDV.Count = 0 Then Exit Sub
+
             If System.IO.File.Exists(NazivFajla) Then
                 Kill(NazivFajla)
             End If
@@ -91,13 +97,8 @@ Public Class frmDIxml
             PohranaPath = TekPath & "DI_" & Now.ToShortDateString.ToString & ".XML"
             PohranaFilter = "Svi (*.*)|*.*"
 
-            ' With no rows in the view, the method returns without writing a file. A same-day file
-            ' has already been deleted by this point.
-            If Dekl.GListOsnsrDV.Count = 0 Then Exit Sub
-
             ' Copies the possibly edited box values back into the shared globals. The XML below
-            ' reads the globals, and the next opening of the form shows these values again. The
-            ' Ispostava value is read straight from its text box later.
+            ' reads the globals, and the next opening of the form shows these values again.
             preslPocDatumT = txtPocDatun.Text
             preslZavDatumT = txtZavDatum.Text
             preslNazivT = txtNaziv.Text
@@ -108,6 +109,7 @@ Public Class frmDIxml
             preslImeT = txtIme.Text
             preslPrezimeT = txtPrezime.Text
             preslSifraDjelatnostiT = txtSifraDjelatnosti.Text
+            preslIspostavaT = txtIspostava.Text
 
             Dim pom As DataRow
             Dim pom1 As DataRowView
@@ -138,7 +140,7 @@ Public Class frmDIxml
             ' Author is the first name, a space and the last name. With both boxes empty it is a
             ' single space.
             X = preslImeT + " " + preslPrezimeT
-            NoviRed = NoviRed + "<Autor dc=" + vs + "http://purl.org/dc/elements/1.1/creator" + vs + ">" + X + "</Autor>"
+            NoviRed = NoviRed + "<Autor dc=" + vs + "http://purl.org/dc/elements/1.1/creator" + vs + ">" + System.Security.SecurityElement.Escape(X) + "</Autor>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & Chr(9)
@@ -186,11 +188,11 @@ Public Class frmDIxml
             NoviRed = Chr(9) & "       "
             ' The period dates are written as typed in the boxes. They are not checked or parsed
             ' again here.
-            NoviRed = NoviRed + "<DatumOd>" + preslPocDatumT + "</DatumOd>"
+            NoviRed = NoviRed + "<DatumOd>" + System.Security.SecurityElement.Escape(preslPocDatumT) + "</DatumOd>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "       "
-            NoviRed = NoviRed + "<DatumDo>" + preslZavDatumT + "</DatumDo>"
+            NoviRed = NoviRed + "<DatumDo>" + System.Security.SecurityElement.Escape(preslZavDatumT) + "</DatumDo>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "    "
@@ -203,11 +205,11 @@ Public Class frmDIxml
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "        "
-            NoviRed = NoviRed + "<Naziv>" + preslNazivT + "</Naziv>"
+            NoviRed = NoviRed + "<Naziv>" + System.Security.SecurityElement.Escape(preslNazivT) + "</Naziv>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "        "
-            NoviRed = NoviRed + "<OIB>" + preslOIBT + "</OIB>"
+            NoviRed = NoviRed + "<OIB>" + System.Security.SecurityElement.Escape(preslOIBT) + "</OIB>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "        "
@@ -215,15 +217,15 @@ Public Class frmDIxml
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "            "
-            NoviRed = NoviRed + "<Mjesto>" + preslMjestoT + "</Mjesto>"
+            NoviRed = NoviRed + "<Mjesto>" + System.Security.SecurityElement.Escape(preslMjestoT) + "</Mjesto>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "            "
-            NoviRed = NoviRed + "<Ulica>" + preslUlicaT + "</Ulica>"
+            NoviRed = NoviRed + "<Ulica>" + System.Security.SecurityElement.Escape(preslUlicaT) + "</Ulica>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "            "
-            NoviRed = NoviRed + "<Broj>" + preslBrojT + "</Broj>"
+            NoviRed = NoviRed + "<Broj>" + System.Security.SecurityElement.Escape(preslBrojT) + "</Broj>"
             XMLBuff.AppendLine(NoviRed)
 
 
@@ -232,7 +234,7 @@ Public Class frmDIxml
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9) & "        "
-            NoviRed = NoviRed + "<SifraDjelatnosti>" + preslSifraDjelatnostiT + "</SifraDjelatnosti>"
+            NoviRed = NoviRed + "<SifraDjelatnosti>" + System.Security.SecurityElement.Escape(preslSifraDjelatnostiT) + "</SifraDjelatnosti>"
             XMLBuff.AppendLine(NoviRed)
 
 
@@ -242,7 +244,7 @@ Public Class frmDIxml
 
 
             NoviRed = Chr(9) & "    "
-            NoviRed = NoviRed + "<Ispostava>" + txtIspostava.Text + "</Ispostava>"
+            NoviRed = NoviRed + "<Ispostava>" + System.Security.SecurityElement.Escape(txtIspostava.Text) + "</Ispostava>"
             XMLBuff.AppendLine(NoviRed)
 
             NoviRed = Chr(9)
@@ -290,7 +292,7 @@ Public Class frmDIxml
                 If Not IsDBNull(pom.Item("Naziv")) Then
                     NazivImovineIliPrava = pom.Item("Naziv")
                 End If
-                NoviRed = NoviRed + "<NazivStvariIliPrava>" + NazivImovineIliPrava + "</NazivStvariIliPrava>"
+                NoviRed = NoviRed + "<NazivStvariIliPrava>" + System.Security.SecurityElement.Escape(NazivImovineIliPrava) + "</NazivStvariIliPrava>"
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
@@ -298,7 +300,7 @@ Public Class frmDIxml
                 If Not IsDBNull(pom.Item("IspravaBroj")) Then
                     IspravaBroj = pom.Item("IspravaBroj")
                 End If
-                NoviRed = NoviRed + "<IspravaBroj>" + IspravaBroj + "</IspravaBroj>"
+                NoviRed = NoviRed + "<IspravaBroj>" + System.Security.SecurityElement.Escape(IspravaBroj) + "</IspravaBroj>"
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
@@ -325,9 +327,14 @@ Public Class frmDIxml
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
+                ' The book value is the year-end book value plus the year's write-off, as the
+                ' KnjigVrijedNaKrajuGodine and SvotaOtpisa columns below give them.
                 Dim Pri2 As Object = 0
-                If Not IsDBNull(pom.Item("NC")) Then
-                    Pri2 = pom.Item("NC")
+                If Not IsDBNull(pom.Item("SadVr")) Then
+                    Pri2 = pom.Item("SadVr")
+                End If
+                If Not IsDBNull(pom.Item("IspVr")) Then
+                    Pri2 = Pri2 + pom.Item("IspVr")
                 End If
                 Y = Y + Pri2
                 VariableVrij = PretBrUStrXML(Val(Pri2))
@@ -340,9 +347,9 @@ Public Class frmDIxml
                 If Not IsDBNull(pom.Item("VijekTr")) Then
                     NutPro = pom.Item("VijekTr")
                 End If
-                ' Useful life and depreciation rate are written with ToString, using the default
-                ' formatting, not the two-decimal format used for amounts.
-                NoviRed = NoviRed + "<VijekTrajanja>" + NutPro.ToString + "</VijekTrajanja>"
+                ' Useful life and depreciation rate are written with a decimal point and no fixed
+                ' number of decimals, not in the two-decimal format used for amounts.
+                NoviRed = NoviRed + "<VijekTrajanja>" + Convert.ToString(NutPro, Globalization.CultureInfo.InvariantCulture) + "</VijekTrajanja>"
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
@@ -350,7 +357,7 @@ Public Class frmDIxml
                 If Not IsDBNull(pom.Item("StopaOtp")) Then
                     StopaOtpisa = pom.Item("StopaOtp")
                 End If
-                NoviRed = NoviRed + "<StopaOtpisa>" + StopaOtpisa.ToString + "</StopaOtpisa>"
+                NoviRed = NoviRed + "<StopaOtpisa>" + Convert.ToString(StopaOtpisa, Globalization.CultureInfo.InvariantCulture) + "</StopaOtpisa>"
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
@@ -382,7 +389,7 @@ Public Class frmDIxml
                     ' The InvBroj column fills the SifraAopOznakeDugIm element.
                     SifraAopaOznakeDugIm = pom.Item("InvBroj")
                 End If
-                NoviRed = NoviRed + "<SifraAopOznakeDugIm>" + SifraAopaOznakeDugIm + "</SifraAopOznakeDugIm>"
+                NoviRed = NoviRed + "<SifraAopOznakeDugIm>" + System.Security.SecurityElement.Escape(SifraAopaOznakeDugIm) + "</SifraAopOznakeDugIm>"
                 XMLBuff.AppendLine(NoviRed)
 
 
@@ -517,9 +524,9 @@ Public Class frmDIxml
     End Function
 
     ''' <summary>
-    ''' Formats an amount with the VB "Fixed" named format: at least one digit before the decimal
-    ''' separator, exactly two after it, and no thousands grouping. For example, 1234.5 becomes
-    ''' "1234.50", with the decimal separator taken from the current culture.
+    ''' Formats an amount as fixed-point: at least one digit before the decimal point, exactly two
+    ''' after it, and no thousands grouping. For example, 1234.5 becomes "1234.50", with a decimal
+    ''' point whatever the current culture, as the XML decimal type needs.
     ''' </summary>
     Public Function PretBrUStrXML(ByVal Broj) As Object
 
@@ -528,7 +535,7 @@ Public Class frmDIxml
         On Error Resume Next
 
         Dim pom = ""
-        pom = Format(Broj, "fixed")
+        pom = CDbl(Broj).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
         PretBrUStrXML = pom
     End Function
 
