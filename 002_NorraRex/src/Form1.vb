@@ -37,8 +37,8 @@ Public Class Form1
 
     ''' <summary>
     ''' Resolves the folders before any button is used. The text file is read first, and the HKLM
-    ''' key is used only when the file gave no destination. Button1 is disabled if neither gives
-    ''' one.
+    ''' key is used only when the file gave no destination. Both install buttons are disabled if
+    ''' neither gives one.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim KKK As Object
@@ -62,6 +62,7 @@ Public Class Form1
                 MsgBox("Ne postoji registar HKLM\" + KKK + Chr(13) + "Osnovna instalacija Nordaza programa nije obavljena." + Chr(13) + Chr(13) + _
                  "Izađite iz ovog programa i pokrenite osnovni SETUP.EXE za Nordaza.net programe.")
                 Button1.Enabled = False
+                btnInstaliraj.Enabled = False
                 Exit Sub
             End If
             OdrDir = ProcitajUlDirUg("Software\Nordaza", "OdrDir")
@@ -69,6 +70,7 @@ Public Class Form1
                 MsgBox("Osnovna instalacija Nordaza programa nije obavljena." + Chr(13) + Chr(13) + _
               "Izađite iz ovog programa i pokrenite osnovni SETUP.EXE za Nordaza.net programe.")
                 Button1.Enabled = False
+                btnInstaliraj.Enabled = False
                 Exit Sub
             End If
             IzvDir = ProcitajUlDirUg("Software\Nordaza", "IzvDir")
@@ -94,6 +96,7 @@ Public Class Form1
             Dim ukeypom As RegistryKey
             ukeypom = Registry.LocalMachine.OpenSubKey(Mjesto)
             TTRES = ukeypom.GetValue(Kljuc)
+            ukeypom.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -265,13 +268,12 @@ gr_1:
             TTTDir = ThisRow("BOdrDir")
             SlashPos = -1
             FullTTTDir = ""
-            ' The extension is taken after the first dot of BOdrDir and then cut to the length of
-            ' the text before the dot. For "Amort1.rpt" the dot is at 7, leaving "rpt", and
-            ' Left("rpt", 6) keeps "rpt".
-            SlashPos = InStr(TTTDir, ".")
+            ' The extension is taken after the last dot of BOdrDir. For "Amort1.rpt" the dot is at
+            ' 7, leaving "rpt".
+            SlashPos = InStrRev(TTTDir, ".")
             If SlashPos > 0 Then
                 TTTDir = Strings.Right(TTTDir, Len(TTTDir) - SlashPos)
-                FullTTTDir = Strings.Left(TTTDir, SlashPos - 1)
+                FullTTTDir = TTTDir
             End If
 
             MojBool = True
@@ -346,8 +348,8 @@ gr_1:
     End Sub
     ''' <summary>
     ''' Reads the settings file as "source;destination", splitting at the first semicolon and
-    ''' trimming both parts into IzvDir and OdrDir. A missing file or a missing semicolon sets both
-    ''' to empty strings.
+    ''' trimming spaces and line breaks from both parts into IzvDir and OdrDir. A missing file or a
+    ''' missing semicolon sets both to empty strings.
     ''' </summary>
     Sub ProcitajTekst()
         Dim SPos As Object
@@ -364,8 +366,8 @@ gr_1:
             SPos = InStr(TxtData, ";")
             Dim LJezDosh As Object = False
             If SPos <> 0 Then
-                Dir = Trim(Strings.Left(TxtData, SPos - 1))
-                File = Trim(Strings.Right(TxtData, Len(TxtData) - SPos))
+                Dir = Strings.Left(TxtData, SPos - 1).Trim()
+                File = Strings.Right(TxtData, Len(TxtData) - SPos).Trim()
                 LJezDosh = True
             End If
         End If
@@ -376,16 +378,17 @@ gr_1:
 
     ''' <summary>
     ''' Returns True when the HKLM subkey exists, since OpenSubKey returns Nothing for a missing
-    ''' key. The key is opened for writing.
+    ''' key. The key is opened for reading only.
     ''' </summary>
     Private Function RegKeyPostoji(ByVal KeyPath) As Object
         Dim key As RegistryKey
 
-        key = Registry.LocalMachine.OpenSubKey(KeyPath, True)
+        key = Registry.LocalMachine.OpenSubKey(KeyPath)
         If key Is Nothing Then
             RegKeyPostoji = False
         Else
             RegKeyPostoji = True
+            key.Close()
         End If
     End Function
 
