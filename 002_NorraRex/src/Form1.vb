@@ -41,7 +41,7 @@ Public Class Form1
     ''' neither gives one.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim KKK As Object
+        Dim RegKljuc As Object
 
         ProgressBar1.Visible = False
         ProgressBar1.Maximum = 100
@@ -57,9 +57,9 @@ Public Class Form1
         ' ProcitajTekst leaves OdrDir empty when the file is missing or has no semicolon, and that
         ' sends control to the registry lookup.
         If OdrDir = "" Then
-            KKK = "Software\Nordaza"
-            If RegKeyPostoji(KKK) = False Then
-                MsgBox("Ne postoji registar HKLM\" + KKK + Chr(13) + "Osnovna instalacija Nordaza programa nije obavljena." + Chr(13) + Chr(13) + _
+            RegKljuc = "Software\Nordaza"
+            If RegKeyPostoji(RegKljuc) = False Then
+                MsgBox("Ne postoji registar HKLM\" + RegKljuc + Chr(13) + "Osnovna instalacija Nordaza programa nije obavljena." + Chr(13) + Chr(13) + _
                  "Izađite iz ovog programa i pokrenite osnovni SETUP.EXE za Nordaza.net programe.")
                 Button1.Enabled = False
                 btnInstaliraj.Enabled = False
@@ -91,16 +91,16 @@ Public Class Form1
     ''' passed on.
     ''' </summary>
     Function ProcitajUlDirUg(ByVal Mjesto, ByVal Kljuc) As Object
-        Dim TTRES As String
+        Dim Vrijednost As String
         Try
-            Dim ukeypom As RegistryKey
-            ukeypom = Registry.LocalMachine.OpenSubKey(Mjesto)
-            TTRES = ukeypom.GetValue(Kljuc)
-            ukeypom.Close()
+            Dim PodKljuc As RegistryKey
+            PodKljuc = Registry.LocalMachine.OpenSubKey(Mjesto)
+            Vrijednost = PodKljuc.GetValue(Kljuc)
+            PodKljuc.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        ProcitajUlDirUg = TTRES
+        ProcitajUlDirUg = Vrijednost
     End Function
 
     Private Sub btnIzlaz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIzlaz.Click
@@ -137,33 +137,33 @@ Public Class Form1
         ProgressBar1.Value = 0
 
         ' bazni direktorij Osnsr
-        Dim apan2 As Object
-        apan2 = osnPath + "\Osnsr"
-        If Directory.Exists(apan2) = False Then
-            MkDir(apan2)
+        Dim OsnsrDir As Object
+        OsnsrDir = osnPath + "\Osnsr"
+        If Directory.Exists(OsnsrDir) = False Then
+            MkDir(OsnsrDir)
         End If
 
         ' Source files carry an extension ending in an underscore and get their real extension in
         ' the destination name.
-        KopirajFajl1(IzvDir, "Osnsr.ex_", apan2 + "\Osnsr.exe")
+        KopirajFajl1(IzvDir, "Osnsr.ex_", OsnsrDir + "\Osnsr.exe")
 
         ' bazni direktorij Osnsr Reporti
-        Dim apan3 As Object
-        apan3 = apan2 + "\osnsrReporti"
-        If Directory.Exists(apan3) = False Then
-            MkDir(apan3)
+        Dim ReportiDir As Object
+        ReportiDir = OsnsrDir + "\osnsrReporti"
+        If Directory.Exists(ReportiDir) = False Then
+            MkDir(ReportiDir)
         End If
 
-        KopirajFajl1(IzvDir, "osnsrReporti\Amort1.rp_", apan3 + "\Amort1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\AmortA1.rp_", apan3 + "\AmortA1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\AmortB1.rp_", apan3 + "\AmortB1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\AmortC1.rp_", apan3 + "\AmortC1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\AmortD1.rp_", apan3 + "\AmortD1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\Kartica1.rp_", apan3 + "\Kartica1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsr1.rp_", apan3 + "\ListOsnsr1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsrA1.rp_", apan3 + "\ListOsnsrA1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsrB1.rp_", apan3 + "\ListOsnsrB1.rpt")
-        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsrC1.rp_", apan3 + "\ListOsnsrC1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\Amort1.rp_", ReportiDir + "\Amort1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\AmortA1.rp_", ReportiDir + "\AmortA1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\AmortB1.rp_", ReportiDir + "\AmortB1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\AmortC1.rp_", ReportiDir + "\AmortC1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\AmortD1.rp_", ReportiDir + "\AmortD1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\Kartica1.rp_", ReportiDir + "\Kartica1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsr1.rp_", ReportiDir + "\ListOsnsr1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsrA1.rp_", ReportiDir + "\ListOsnsrA1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsrB1.rp_", ReportiDir + "\ListOsnsrB1.rpt")
+        KopirajFajl1(IzvDir, "osnsrReporti\ListOsnsrC1.rp_", ReportiDir + "\ListOsnsrC1.rpt")
 
         ProgressBar1.Visible = False
         Label1.Text = "Gotovo."
@@ -174,9 +174,9 @@ Public Class Form1
 
 gr_1:
         If Err.Number <> 0 Then
-            Dim KK
-            KK = "Greška # " & Str(Err.Number) & " prilikom instalacije " & Err.Source & Chr(13) & Chr(10) & Err.Description & Chr(13) + "Nastavljamo ..."
-            MsgBox(KK, MsgBoxStyle.Information, "Error")
+            Dim Poruka
+            Poruka = "Greška # " & Str(Err.Number) & " prilikom instalacije " & Err.Source & Chr(13) & Chr(10) & Err.Description & Chr(13) + "Nastavljamo ..."
+            MsgBox(Poruka, MsgBoxStyle.Information, "Error")
             Resume Next
         End If
     End Sub
@@ -191,17 +191,16 @@ gr_1:
 
         On Error GoTo gr_1
 
-        Dim TTTDir As Object
+        Dim Putanja As Object
         Dim IzvFajl As Object
         Dim SysDir As Object = ""
-        Dim FullTTTDir As Object
+        Dim Ekstenzija As Object
         Dim SlashPos As Object
         Dim DataDir As Object
         Dim RowDataView As DataRowView
         Dim ThisRow As DataRow
         Dim TIzvDir As String
-        Dim MojBool As Object
-        Dim Temp As Object
+        Dim Kopiraj As Object
 
         TEKBRFAJLA = 0
         UKBRFAJLOVA = 0
@@ -257,40 +256,38 @@ gr_1:
             ' "a.dll". With no backslash both stay empty.
             IzvFajl = ""
             SysDir = ""
-            TTTDir = ThisRow("BIzvDir")
+            Putanja = ThisRow("BIzvDir")
             SlashPos = -1
-            SlashPos = InStr(TTTDir, "\")
+            SlashPos = InStr(Putanja, "\")
             If SlashPos > 0 Then
-                IzvFajl = Strings.Right(TTTDir, Len(TTTDir) - SlashPos)
-                SysDir = Strings.Left(TTTDir, SlashPos - 1)
+                IzvFajl = Strings.Right(Putanja, Len(Putanja) - SlashPos)
+                SysDir = Strings.Left(Putanja, SlashPos - 1)
             End If
-            TTTDir = ""
-            TTTDir = ThisRow("BOdrDir")
+            Putanja = ThisRow("BOdrDir")
             SlashPos = -1
-            FullTTTDir = ""
+            Ekstenzija = ""
             ' The extension is taken after the last dot of BOdrDir. For "Amort1.rpt" the dot is at
             ' 7, leaving "rpt".
-            SlashPos = InStrRev(TTTDir, ".")
+            SlashPos = InStrRev(Putanja, ".")
             If SlashPos > 0 Then
-                TTTDir = Strings.Right(TTTDir, Len(TTTDir) - SlashPos)
-                FullTTTDir = TTTDir
+                Putanja = Strings.Right(Putanja, Len(Putanja) - SlashPos)
+                Ekstenzija = Putanja
             End If
 
-            MojBool = True
             ' RPT files are copied only when chkPregazi is checked, so existing report layouts are
             ' kept by default. All other files are always copied.
-            Select Case UCase(FullTTTDir)
+            Select Case UCase(Ekstenzija)
                 Case "RPT"
                     If chkPregazi.Checked = True Then
-                        MojBool = True
+                        Kopiraj = True
                     Else
-                        MojBool = False
+                        Kopiraj = False
                     End If
                 Case Else
-                    MojBool = True
+                    Kopiraj = True
             End Select
 
-            If MojBool = True Then
+            If Kopiraj = True Then
                 ' Only the file name after the first backslash of BIzvDir is appended to IzvDir,
                 ' so a file not found there comes from the application folder. Tip 1 goes under
                 ' osnPath, Tip 11 under the Windows folder, and other Tip values copy nothing.
@@ -303,10 +300,9 @@ gr_1:
                     End If
                 Else
                     ' kopiranje SYS
-                    Temp = IzvDir + "Sys\"
                     ' Rows from the Sys folder are read from the Sys subfolder of IzvDir and
                     ' copied under osnPath, whatever their Tip.
-                    KopirajFajlN(Temp, IzvFajl, osnPath + "\" + ThisRow("BOdrDir"))
+                    KopirajFajlN(IzvDir + "Sys\", IzvFajl, osnPath + "\" + ThisRow("BOdrDir"))
                 End If
             End If
         Next
@@ -322,9 +318,9 @@ gr_1:
 
 gr_1:
         If Err.Number <> 0 Then
-            Dim P
-            P = "Greška # " & Str(Err.Number) & " prilikom instalacije " & Err.Source & Chr(13) & Chr(10) & Err.Description & Chr(13) + "Nastavljamo ..."
-            MsgBox(P, MsgBoxStyle.Information, "Error")
+            Dim Poruka
+            Poruka = "Greška # " & Str(Err.Number) & " prilikom instalacije " & Err.Source & Chr(13) & Chr(10) & Err.Description & Chr(13) + "Nastavljamo ..."
+            MsgBox(Poruka, MsgBoxStyle.Information, "Error")
             Resume Next
         End If
 
@@ -353,27 +349,23 @@ gr_1:
     ''' </summary>
     Sub ProcitajTekst()
         Dim SPos As Object
-        ' These locals are named Dir and File, so the File class below has to be written as
-        ' System.IO.File.
-        Dim Dir As Object, File As Object
+        Dim TxtIzvDir As Object, TxtOdrDir As Object
         Dim TxtData As String, TxtData1 As Object
-        ' prvo izvuci Dir/File iz txt fajla
-        Dir = ""
-        File = ""
+        ' prvo izvuci TxtIzvDir/TxtOdrDir iz txt fajla
+        TxtIzvDir = ""
+        TxtOdrDir = ""
         TxtData1 = ImeDir + "\" + ImeFajla
         If System.IO.File.Exists(TxtData1) Then
             TxtData = System.IO.File.ReadAllText(TxtData1)
             SPos = InStr(TxtData, ";")
-            Dim LJezDosh As Object = False
             If SPos <> 0 Then
-                Dir = Strings.Left(TxtData, SPos - 1).Trim()
-                File = Strings.Right(TxtData, Len(TxtData) - SPos).Trim()
-                LJezDosh = True
+                TxtIzvDir = Strings.Left(TxtData, SPos - 1).Trim()
+                TxtOdrDir = Strings.Right(TxtData, Len(TxtData) - SPos).Trim()
             End If
         End If
 
-        IzvDir = Dir
-        OdrDir = File
+        IzvDir = TxtIzvDir
+        OdrDir = TxtOdrDir
     End Sub
 
     ''' <summary>
