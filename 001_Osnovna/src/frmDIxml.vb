@@ -74,13 +74,11 @@ Public Class frmDIxml
             Dim NazivFajla As String
             Dim NoviRed
             Dim VariableVrij
-            Dim VriVar As Integer
-            Dim BrStavki As Integer
-            Dim X, Y, X1, Y1, X2, Y2
+            Dim X, Y, X1, X2
 
             ' Builds one file name per calendar day from the short date of the current culture.
             ' Exporting again on the same day deletes the earlier file and replaces it.
-            NazivFajla = TekPath + "DI_" + Now.ToShortDateString.ToString + ".XML"
+            NazivFajla = TekPath + "DI_" + Now.ToShortDateString + ".XML"
 
             ' With no rows in the view, the method returns without writing a file, and a same-day
             ' file stays as it is.
@@ -92,9 +90,9 @@ Public Class frmDIxml
 
             ' These shared Pohrana values describe the new file for frmPohranaFajla, which is
             ' opened after the file is written.
-            PohranaFajl = "DI_" & Now.ToShortDateString.ToString & ".XML"
+            PohranaFajl = "DI_" & Now.ToShortDateString & ".XML"
             PohranaDir = TekPath
-            PohranaPath = TekPath & "DI_" & Now.ToShortDateString.ToString & ".XML"
+            PohranaPath = TekPath & "DI_" & Now.ToShortDateString & ".XML"
             PohranaFilter = "Svi (*.*)|*.*"
 
             ' Copies the possibly edited box values back into the shared globals. The XML below
@@ -317,39 +315,39 @@ Public Class frmDIxml
                 ' A null NC counts as 0 so that adding it to the total still works. For example,
                 ' NC values of 1000 and 250.5 in two rows make X = 1250.5, which is later written
                 ' as 1250.50.
-                Dim Pri1 As Object = 0
+                Dim NabavnaVrijednost As Object = 0
                 If Not IsDBNull(pom.Item("NC")) Then
-                    Pri1 = pom.Item("NC")
+                    NabavnaVrijednost = pom.Item("NC")
                 End If
-                X = X + Pri1
-                VariableVrij = PretBrUStrXML(Val(Pri1))
+                X = X + NabavnaVrijednost
+                VariableVrij = PretBrUStrXML(Val(NabavnaVrijednost))
                 NoviRed = NoviRed + "<NabavnaVrijednost>" + VariableVrij + "</NabavnaVrijednost>"
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
                 ' The book value is the year-end book value plus the year's write-off, as the
                 ' KnjigVrijedNaKrajuGodine and SvotaOtpisa columns below give them.
-                Dim Pri2 As Object = 0
+                Dim KnjigVrijednost As Object = 0
                 If Not IsDBNull(pom.Item("SadVr")) Then
-                    Pri2 = pom.Item("SadVr")
+                    KnjigVrijednost = pom.Item("SadVr")
                 End If
                 If Not IsDBNull(pom.Item("IspVr")) Then
-                    Pri2 = Pri2 + pom.Item("IspVr")
+                    KnjigVrijednost = KnjigVrijednost + pom.Item("IspVr")
                 End If
-                Y = Y + Pri2
-                VariableVrij = PretBrUStrXML(Val(Pri2))
+                Y = Y + KnjigVrijednost
+                VariableVrij = PretBrUStrXML(Val(KnjigVrijednost))
                 NoviRed = NoviRed + "<KnjigVrijednost>" + VariableVrij + "</KnjigVrijednost>"
                 XMLBuff.AppendLine(NoviRed)
 
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
-                Dim NutPro As Object = ""
+                Dim VijekTrajanja As Object = ""
                 If Not IsDBNull(pom.Item("VijekTr")) Then
-                    NutPro = pom.Item("VijekTr")
+                    VijekTrajanja = pom.Item("VijekTr")
                 End If
                 ' Useful life and depreciation rate are written with a decimal point and no fixed
                 ' number of decimals, not in the two-decimal format used for amounts.
-                NoviRed = NoviRed + "<VijekTrajanja>" + Convert.ToString(NutPro, Globalization.CultureInfo.InvariantCulture) + "</VijekTrajanja>"
+                NoviRed = NoviRed + "<VijekTrajanja>" + Convert.ToString(VijekTrajanja, Globalization.CultureInfo.InvariantCulture) + "</VijekTrajanja>"
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
@@ -361,24 +359,24 @@ Public Class frmDIxml
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
-                Dim Pri3 As Object = 0
+                Dim SvotaOtpisa As Object = 0
                 If Not IsDBNull(pom.Item("IspVr")) Then
-                    Pri3 = pom.Item("IspVr")
+                    SvotaOtpisa = pom.Item("IspVr")
                 End If
                 ' X1 sums IspVr, the depreciation amount, over all rows. A null value counts as 0.
-                X1 = X1 + Pri3
-                VariableVrij = PretBrUStrXML(Val(Pri3))
+                X1 = X1 + SvotaOtpisa
+                VariableVrij = PretBrUStrXML(Val(SvotaOtpisa))
                 NoviRed = NoviRed + "<SvotaOtpisa>" + VariableVrij + "</SvotaOtpisa>"
                 XMLBuff.AppendLine(NoviRed)
 
                 NoviRed = Chr(9) & Chr(9) & Chr(9) & "   "
-                Dim Pri4 As Object = 0
+                Dim KnjigVrijedNaKrajuGodine As Object = 0
                 If Not IsDBNull(pom.Item("SadVr")) Then
-                    Pri4 = pom.Item("SadVr")
+                    KnjigVrijedNaKrajuGodine = pom.Item("SadVr")
                 End If
                 ' X2 sums SadVr, the book value at year end, over all rows.
-                X2 = X2 + Pri4
-                VariableVrij = PretBrUStrXML(Val(Pri4))
+                X2 = X2 + KnjigVrijedNaKrajuGodine
+                VariableVrij = PretBrUStrXML(Val(KnjigVrijedNaKrajuGodine))
                 NoviRed = NoviRed + "<KnjigVrijedNaKrajuGodine>" + VariableVrij + "</KnjigVrijedNaKrajuGodine>"
                 XMLBuff.AppendLine(NoviRed)
 
@@ -491,9 +489,7 @@ Public Class frmDIxml
     ''' differs on every call.
     ''' </summary>
     Function IdentifikatorJe(ByVal tstring) As Object
-        Dim pom As String = tstring
-        pom = System.Guid.NewGuid().ToString()
-        IdentifikatorJe = pom
+        IdentifikatorJe = System.Guid.NewGuid().ToString()
     End Function
 
     ''' <summary>
